@@ -137,68 +137,68 @@ Public Class PribeRio
                 Select Case mCommand
 
                     Case Pump913drv.prCommand.prPumpMode 'give status values
-                        PumpStatus = gDrv.PumpRegister(Pump913drv.regRequest.regPumpStatus)
-                        AlarmVal = gDrv.PumpRegister(Pump913drv.regRequest.regAlarm)
-                        PumpingMoode = gDrv.PumpRegister(Pump913drv.regRequest.regPumpMode)
-                        Heater = gDrv.PumpRegister(Pump913drv.regRequest.regHeaterValue)
+                        PumpStatus = gDrv.get_PumpRegister(Pump913drv.regRequest.regPumpStatus)
+                        AlarmVal = gDrv.get_PumpRegister(Pump913drv.regRequest.regAlarm)
+                        PumpingMoode = gDrv.get_PumpRegister(Pump913drv.regRequest.regPumpMode)
+                        Heater = gDrv.get_PumpRegister(Pump913drv.regRequest.regHeaterValue)
 
                     Case Pump913drv.prCommand.PrePress 'give pressure and flow values
-                        NULmbaroffet = gDrv.Preset(prRequest.rePressure, prResult.prcold)
+                        NULmbaroffet = gDrv.get_Preset(prRequest.rePressure, prResult.prcold)
                         ' The cold preset is the zero offset, and warm minus cold is scaled by
                         ' 0.542888. Example: warm 1000 and cold 100 give (1000 - 100) * 0.542888 =
                         ' 488.60.
-                        PrePress = (gDrv.Preset(prRequest.rePressure, prResult.prWarm) - NULmbaroffet) * 0.542888
-                        FeedingHeightOffset = gDrv.Preset(prRequest.rePresCo2, prResult.prcold) * 0.542888
+                        PrePress = (gDrv.get_Preset(prRequest.rePressure, prResult.prWarm) - NULmbaroffet) * 0.542888
+                        FeedingHeightOffset = gDrv.get_Preset(prRequest.rePresCo2, prResult.prcold) * 0.542888
                         ' FlowDesired uses the PrePress and FeedingHeightOffset computed just
                         ' above, so these lines must keep this order.
-                        FlowDesired = gDrv(Sensor.snFlowgewenst, Result.rsMbar) + PrePress + FeedingHeightOffset
+                        FlowDesired = gDrv.get_ADC(Sensor.snFlowgewenst, Result.rsMbar) + PrePress + FeedingHeightOffset
 
                     Case Pump913drv.prCommand.prMbar 'give sensortemp and temp values
-                        strtemp = gDrv.Sensor(Pump913drv.Sensor.snMain, Pump913drv.Result.rsTemprature)
+                        strtemp = gDrv.get_ADC(Pump913drv.Sensor.snMain, Pump913drv.Result.rsTemprature)
                         MainSensTemp = removeGTLT(strtemp)
-                        strtemp = gDrv.Sensor(Pump913drv.Sensor.snextra, Pump913drv.Result.rsTemprature)
+                        strtemp = gDrv.get_ADC(Pump913drv.Sensor.snextra, Pump913drv.Result.rsTemprature)
                         ExtraSensorTemp = removeGTLT(strtemp)
-                        DewarPress = gDrv(Sensor.snPressure, Result.rsMbar)
+                        DewarPress = gDrv.get_ADC(Sensor.snPressure, Result.rsMbar)
                         ' Uses the warm CO2 preset minus the zero offset with the same 0.542888
                         ' scale, divides by 0.808, rounds to 0.1 and adds 2.0. Example: a raw
                         ' difference of 100 gives 54.2888 / 0.808 = 67.19, then *10 + 20 = 691.89,
                         ' CInt gives 692, and /10 gives 69.2.
-                        Dewarlevel = CInt(((((gDrv.Preset(prRequest.rePresCo2, prResult.prWarm) - NULmbaroffet) * 0.542888) / 0.808) * 10) + 20) / 10
+                        Dewarlevel = CInt(((((gDrv.get_Preset(prRequest.rePresCo2, prResult.prWarm) - NULmbaroffet) * 0.542888) / 0.808) * 10) + 20) / 10
                         ' Recomputed here so FlowPreset gets a fresh value. PrePress is still the
                         ' one from the last PrePress event.
-                        FeedingHeightOffset = gDrv.Preset(prRequest.rePresCo2, prResult.prcold) * 0.542888
+                        FeedingHeightOffset = gDrv.get_Preset(prRequest.rePresCo2, prResult.prcold) * 0.542888
                         ' FlowPreset depends on PumpingMoode, PrePress and FlowDesired from
                         ' earlier events. It lags until the prPumpMode and PrePress events have
                         ' each arrived.
                         If PumpingMoode = 15 Then
-                            FlowPreset = Val(gDrv.RS232Get(Pump913drv.RScon.rscFlow)) + PrePress + FeedingHeightOffset
+                            FlowPreset = Val(gDrv.get_RS232Get(Pump913drv.RScon.rscFlow)) + PrePress + FeedingHeightOffset
                         ElseIf PumpingMoode = 13 Or PumpingMoode = 14 Then
                             ' In modes 13 and 14 the RS232 flow is a percentage of the
                             ' desired-flow reading. Example: desired 200 mbar and RS232 flow 50
                             ' give 100 plus PrePress and FeedingHeightOffset. Val returns 0 for a
                             ' non-numeric reply.
-                            FlowPreset = ((gDrv(Sensor.snFlowgewenst, Result.rsMbar) * Val(gDrv.RS232Get(Pump913drv.RScon.rscFlow))) / 100) + PrePress + FeedingHeightOffset
+                            FlowPreset = ((gDrv.get_ADC(Sensor.snFlowgewenst, Result.rsMbar) * Val(gDrv.get_RS232Get(Pump913drv.RScon.rscFlow))) / 100) + PrePress + FeedingHeightOffset
                         Else
                             FlowPreset = FlowDesired
                         End If
-                        strtemp = gDrv.Sensor(Pump913drv.Sensor.snTempSetpoint, Pump913drv.Result.rsTemprature)
+                        strtemp = gDrv.get_ADC(Pump913drv.Sensor.snTempSetpoint, Pump913drv.Result.rsTemprature)
                         TempPotm = removeGTLT(strtemp)
 
                     Case Pump913drv.prCommand.regAlarm 'give fill timer interval
-                        FillTimeInterval = gDrv.PumpTimer(Pump913drv.TimeRequest.trTimerCurrent)
+                        FillTimeInterval = gDrv.get_PumpTimer(Pump913drv.TimeRequest.trTimerCurrent)
 
                     Case Pump913drv.prCommand.regTimeEndOfFill 'give time to end of fill
-                        FillTimeTogo = gDrv.PumpTimer(Pump913drv.TimeRequest.trEETimerPreset)
+                        FillTimeTogo = gDrv.get_PumpTimer(Pump913drv.TimeRequest.trEETimerPreset)
 
                     Case Pump913drv.prCommand.prCO2 'give RS232 values
-                        strtemp = gDrv.RS232Get(Pump913drv.RScon.rscTemprature)
+                        strtemp = gDrv.get_RS232Get(Pump913drv.RScon.rscTemprature)
                         Temp = removeGTLT(strtemp)
                         If PumpingMoode = 14 Then
-                            Flow = gDrv.RS232Get(Pump913drv.RScon.rscFlow)
+                            Flow = gDrv.get_RS232Get(Pump913drv.RScon.rscFlow)
                         Else
-                            Flow = gDrv.RS232Get(Pump913drv.RScon.rscFlow)
+                            Flow = gDrv.get_RS232Get(Pump913drv.RScon.rscFlow)
                         End If
-                        Control = gDrv.RS232Get(Pump913drv.RScon.rscControl)
+                        Control = gDrv.get_RS232Get(Pump913drv.RScon.rscControl)
 
                     End Select
 
@@ -211,10 +211,10 @@ Public Class PribeRio
 
                         Case Pump913drv.prCommand.prCO2
 
-                            strtemp = gDrv.RS232Get(Pump913drv.RScon.rscTemprature)
+                            strtemp = gDrv.get_RS232Get(Pump913drv.RScon.rscTemprature)
                             Temp = removeGTLT(strtemp)
-                            Flow = gDrv.RS232Get(Pump913drv.RScon.rscFlow)
-                            Control = gDrv.RS232Get(Pump913drv.RScon.rscControl)
+                            Flow = gDrv.get_RS232Get(Pump913drv.RScon.rscFlow)
+                            Control = gDrv.get_RS232Get(Pump913drv.RScon.rscControl)
 
                         Case Pump913drv.prCommand.PressureMode
                             'driverdata get ready
@@ -274,16 +274,16 @@ L1:
     ' Part 5. SetData
     '******************************<
     Public Function setcomport(comnumber As Integer) As Boolean
-        Return gDrv.CommPort(comnumber)
+        Return gDrv.get_CommPort(comnumber)
     End Function
     Public Function SetContr(ContrSet As Int32) As Boolean
-        Return gDrv.RS232Set(Pump913drv.RScon.rscControl, ContrSet)
+        Return gDrv.get_RS232Set(Pump913drv.RScon.rscControl, ContrSet)
     End Function
     Public Function SetFlow(FlowSet As Int32) As Boolean
-        Return gDrv.RS232Set(Pump913drv.RScon.rscFlow, FlowSet)
+        Return gDrv.get_RS232Set(Pump913drv.RScon.rscFlow, FlowSet)
     End Function
     Public Function SetTemp(TempSet As Int32) As Boolean
-        Return gDrv.RS232Set(Pump913drv.RScon.rscTemprature, TempSet)
+        Return gDrv.get_RS232Set(Pump913drv.RScon.rscTemprature, TempSet)
     End Function
 
     '******************************>
@@ -304,17 +304,17 @@ L1:
     ''' success flag. After DriverDC, gDrv is Nothing and the call throws.
     ''' </summary>
     Public Function getpressure(ByRef pressure As Int32) As Boolean
-        pressure = gDrv.Sensor(Sensor.snPressure, Result.rsMbar)
+        pressure = gDrv.get_ADC(Sensor.snPressure, Result.rsMbar)
         Return driveractive
     End Function
 
     Public Function getheater(ByRef heater As Int32) As Boolean
-        heater = gDrv.PumpRegister(Pump913drv.regRequest.regHeaterValue)
+        heater = gDrv.get_PumpRegister(Pump913drv.regRequest.regHeaterValue)
         Return driveractive
     End Function
 
     Public Function getpumpstatus(ByRef pumpget As Int32) As Boolean
-        pumpget = gDrv.PumpRegister(regRequest.regPumpStatus)
+        pumpget = gDrv.get_PumpRegister(regRequest.regPumpStatus)
         Return driveractive
     End Function
 
@@ -379,10 +379,10 @@ L1:
         Dim R As Object
         Select Case mSensor
             Case Pump913drv.Sensor.snMain, Pump913drv.Sensor.snextra, Pump913drv.Sensor.snPressure, Pump913drv.Sensor.snFlowistig
-                R = gDrv(mSensor, Pump913drv.Result.rsResistance)
+                R = gDrv.get_ADC(mSensor, Pump913drv.Result.rsResistance)
                 If (R <= mPTRes(325)) And (R >= mPTRes(0)) Then
                     x = 162
-                    x2 = 325
+                    x2 = 326
                     x1 = 0
                     ' Stops when mPTRes(x) <= R < mPTRes(x + 1). x1 and x2 bracket the answer and
                     ' x is their integer midpoint, starting at 162.

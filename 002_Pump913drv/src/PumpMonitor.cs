@@ -300,7 +300,8 @@ namespace Pump913drv
 		snExttempsetvalue,
 		snFlowgewenst,
 		snTEMcomp,
-		snPresINT
+		snPresINT,
+		snFlowistig
 	}
 
 	/// <summary>
@@ -412,6 +413,44 @@ namespace Pump913drv
 		[MethodImpl(MethodImplOptions.InternalCall)]
 		[DispId(1610809371)]
 		public virtual extern void mPumpReady([In][Out] ref prCommand mCommand, [In][Out][MarshalAs(UnmanagedType.BStr)] ref string mPumpCommand, [In][Out][MarshalAs(UnmanagedType.BStr)] ref string mBuffer);
+
+		[DispId(1073938441)]
+		public virtual extern object mwtmrFastPoll
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[return: MarshalAs(UnmanagedType.IDispatch)]
+			[DispId(1073938441)]
+			get;
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[DispId(1073938441)]
+			[param: In]
+			[param: MarshalAs(UnmanagedType.IDispatch)]
+			set;
+		}
+
+		[IndexerName("DrvSerialNumber")]
+		[DispId(1745027087)]
+		public virtual extern object this[[In][MarshalAs(UnmanagedType.BStr)] string mSerialNumber = "00000000"] { [MethodImpl(MethodImplOptions.InternalCall)] [return: MarshalAs(UnmanagedType.Struct)] [DispId(1745027087)] get; }
+
+		[DispId(1745027086)]
+		public virtual extern object PumpSerialNumber
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[return: MarshalAs(UnmanagedType.Struct)]
+			[DispId(1745027086)]
+			get;
+		}
+
+		[DispId(1745027079)]
+		public virtual extern string PumpInfo
+		{
+			[MethodImpl(MethodImplOptions.InternalCall)]
+			[return: MarshalAs(UnmanagedType.BStr)]
+			[DispId(1745027079)]
+			get;
+		}
+
+		public virtual extern event __PumpMonitor_PumpReadyEventHandler PumpReady;
 	}
 
 	/// <summary>
