@@ -76,13 +76,14 @@ Public Class PribeRio
     Public Function DriverInit() As Boolean
         driverDCmarked = False
         driveractive = False
+        n = 0
         gConn = New Pump913drv.Connector
         gDrv = gConn.PumpMonitor
         Define_Pt100_temp()
 
         ' Blocks the caller for up to 100 polls of 100 ms (about 10 s) until gDrv_PumpReady sets
         ' driveractive. On timeout it shows a message box, requests a disconnect and returns
-        ' False. The counter n is shared with DriverDisconnect, which resets it.
+        ' False. The counter n is shared with DriverDisconnect, and both reset it.
         Do Until driveractive = True
             If n = 100 Then
                 MsgBox("Driver Timeout")
