@@ -10,7 +10,7 @@ namespace Pump913drv
 	/// interface, so do not reorder or insert members.
 	/// </summary>
 	[ComImport]
-	[TypeLibType(16)]
+	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[Guid("4B0551A6-5B7F-41B5-893F-A6FEDE748822")]
 	public interface PumpMonitor___v0
 	{
@@ -160,7 +160,7 @@ namespace Pump913drv
 	/// </summary>
 	[ComImport]
 	[Guid("B1B965C0-D018-467A-BD66-B67E00A66616")]
-	[TypeLibType(4304)]
+	[TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FDual | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
 	public interface _PumpMonitor
 	{
 		[DispId(1745027085)]
@@ -323,7 +323,7 @@ namespace Pump913drv
 	/// </summary>
 	[Guid("CDD1E299-EA5F-4C72-BAC6-48DC41E6042F")]
 	[ComImport]
-	[ComSourceInterfaces("Pump913drv.__PumpMonitor\x0\0")]
+	[ComSourceInterfaces("Pump913drv.__PumpMonitor\0\0")]
 	[ClassInterface(ClassInterfaceType.None)]
 	public class PumpMonitorClass : _PumpMonitor, PumpMonitor, __PumpMonitor_Event
 	{

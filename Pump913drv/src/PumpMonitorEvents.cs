@@ -61,7 +61,7 @@ namespace Pump913drv
 	[ComImport]
 	[Guid("395113BF-79E0-4BA3-9846-8D99FA0C0212")]
 	[InterfaceType(ComInterfaceType.InterfaceIsIDispatch)]
-	[TypeLibType(4240)]
+	[TypeLibType(TypeLibTypeFlags.FHidden | TypeLibTypeFlags.FNonExtensible | TypeLibTypeFlags.FDispatchable)]
 	public interface __PumpMonitor
 	{
 		[DispId(1)]
@@ -77,7 +77,7 @@ namespace Pump913drv
 	/// </summary>
 	[ComEventInterface(typeof(__PumpMonitor), typeof(__PumpMonitor_EventProvider))]
 	[ComVisible(false)]
-	[TypeLibType(16)]
+	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	public interface __PumpMonitor_Event
 	{
 		event __PumpMonitor_PumpReadyEventHandler PumpReady;
