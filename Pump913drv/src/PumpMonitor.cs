@@ -499,25 +499,7 @@ namespace Pump913drv
 		private void Init()
 		{
 			System.Runtime.InteropServices.ComTypes.IConnectionPoint ppCP = null;
-			Guid guid = new Guid(new byte[16]
-			{
-				191,
-				19,
-				81,
-				57,
-				224,
-				121,
-				163,
-				75,
-				152,
-				70,
-				141,
-				153,
-				250,
-				12,
-				2,
-				18
-			});
+			Guid guid = typeof(__PumpMonitor).GUID;
 			this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out ppCP);
 			this.m_ConnectionPoint = ppCP;
 			this.m_aEventSinkHelpers = new System.Collections.ArrayList();
