@@ -498,10 +498,8 @@ namespace Pump913drv
 		/// </summary>
 		private void Init()
 		{
-			System.Runtime.InteropServices.ComTypes.IConnectionPoint ppCP = null;
 			Guid guid = typeof(__PumpMonitor).GUID;
-			this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out ppCP);
-			this.m_ConnectionPoint = ppCP;
+			this.m_ConnectionPointContainer.FindConnectionPoint(ref guid, out this.m_ConnectionPoint);
 			this.m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -521,11 +519,9 @@ namespace Pump913drv
 				// Each subscription gets its own sink and its own Advise, so adding the same
 				// handler twice calls it twice, and one removal detaches only one of them.
 				__PumpMonitor_SinkHelper sinkHelper = new __PumpMonitor_SinkHelper();
-				int pdwCookie = 0;
 				// The sink is advised before its delegate is set, so an event arriving in between
 				// reaches a sink with a null delegate and is dropped.
-				this.m_ConnectionPoint.Advise(sinkHelper, out pdwCookie);
-				sinkHelper.m_dwCookie = pdwCookie;
+				this.m_ConnectionPoint.Advise(sinkHelper, out sinkHelper.m_dwCookie);
 				sinkHelper.m_PumpReadyDelegate = handler;
 				this.m_aEventSinkHelpers.Add(sinkHelper);
 			}
@@ -546,7 +542,7 @@ namespace Pump913drv
 					for (int i = 0; i < count; i++)
 					{
 						__PumpMonitor_SinkHelper sinkHelper = (__PumpMonitor_SinkHelper)this.m_aEventSinkHelpers[i];
-						if (sinkHelper.m_PumpReadyDelegate != null && ((System.Delegate)sinkHelper.m_PumpReadyDelegate).Equals(handler))
+						if (sinkHelper.m_PumpReadyDelegate != null && sinkHelper.m_PumpReadyDelegate.Equals(handler))
 						{
 							this.m_aEventSinkHelpers.RemoveAt(i);
 							// Unadvise needs the connection point, so it runs before any release
